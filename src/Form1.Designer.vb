@@ -90,7 +90,7 @@ Partial Class Form1
         '
         Me.CohesionUpDown.DecimalPlaces = 2
         Me.CohesionUpDown.Location = New System.Drawing.Point(12, 32)
-        Me.CohesionUpDown.Maximum = New Decimal(New Integer() {2000, 0, 0, 0})
+        Me.CohesionUpDown.Maximum = New Decimal(New Integer() {600, 0, 0, 0})
         Me.CohesionUpDown.Name = "CohesionUpDown"
         Me.CohesionUpDown.Size = New System.Drawing.Size(200, 20)
         Me.CohesionUpDown.TabIndex = 1
