@@ -17,7 +17,9 @@ Public Class Form1
     Private Sub Input_Changed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _
         CohesionUpDown.ValueChanged, PhiUpDown.ValueChanged, Sigma1UpDown.ValueChanged, Sigma23UpDown.ValueChanged, _
         PorepressureUpDown.ValueChanged, CoPointCheckBox.CheckedChanged, TailCheckBox.CheckedChanged, PathCheckBox.CheckedChanged
-        Redraw()
+        ' InitializeComponent meldet beim Setzen der Startwerte schon Änderungen; diese halben
+        ' Zustände kämen sonst in Spur und Pfad. Gezeichnet wird erst ab Form1_Load.
+        If IsHandleCreated Then Redraw()
     End Sub
 
     ''' <summary>
