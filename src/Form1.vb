@@ -37,8 +37,9 @@ Public Class Form1
         mPQ.Sigma23 = Sigma23UpDown.Value
         mPQ.Porepressure = PorepressureUpDown.Value
 
-        ShowImage(MohrPictureBox, mST.DrawMohrColoumb(DIAGRAM_WIDTH, DIAGRAM_HEIGHT, DIAGRAM_MARGIN, CoPointCheckBox.Checked, mTests.ToArray()))
-        ShowImage(PQPictureBox, mPQ.DrawPQ(DIAGRAM_WIDTH, DIAGRAM_HEIGHT, DIAGRAM_MARGIN, mTests.ToArray(), TailCheckBox.Checked, PathCheckBox.Checked))
+        Dim tests As Data() = mTests.ToArray()
+        ShowImage(MohrPictureBox, mST.DrawMohrColoumb(DIAGRAM_WIDTH, DIAGRAM_HEIGHT, DIAGRAM_MARGIN, CoPointCheckBox.Checked, tests))
+        ShowImage(PQPictureBox, mPQ.DrawPQ(DIAGRAM_WIDTH, DIAGRAM_HEIGHT, DIAGRAM_MARGIN, tests, TailCheckBox.Checked, PathCheckBox.Checked))
     End Sub
 
     ' Das neue Bild ersetzt das alte, das hier entsorgt wird.
