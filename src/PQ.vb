@@ -242,7 +242,7 @@ Public Class PQ
 
             Dim krvMC(1) As Point
             krvMC(0).X = margin
-            krvMC(0).Y = height - margin - kP
+            krvMC(0).Y = height - margin - CInt(kP * ratio)
             krvMC(1).X = margin + SIGMA_MAX * ratio
             krvMC(1).Y = height - margin - CInt(Math.Sin(mPhi * Math.PI / 180) * SIGMA_MAX + kP) * ratio
             ' If the line leaves the frame through the top, its end is moved to the top edge.

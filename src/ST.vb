@@ -185,7 +185,7 @@ Public Class ST
             ' Zeichne die Grenzgerade
             Dim krvMC(1) As Point
             krvMC(0).X = margin
-            krvMC(0).Y = height - margin - mC
+            krvMC(0).Y = height - margin - CInt(mC * ratio)
             krvMC(1).X = margin + SIGMA_MAX * ratio
             ' Line τ = c + σ·tan φ from σ = 0 to SIGMA_MAX. A c of 10 and a φ of 30° give a slope
             ' of 0.577.

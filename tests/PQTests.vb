@@ -8,6 +8,12 @@ Public Class PQTests
             Assert.Equal(Color.Blue.ToArgb(), bmap.GetPixel(200, 550).ToArgb())
             Assert.Equal(Color.Violet.ToArgb(), bmap.GetPixel(350, 491).ToArgb())
         End Using
+
+        ' Bei 0.5 Pixel je kN/m² beginnt die Gerade mit c·cos φ = 86.6 bei 43 Pixeln über der p-Achse.
+        diagram.Cohesion = 100
+        Using bmap As Bitmap = diagram.DrawPQ(500, 400, 50)
+            Assert.Equal(Color.Violet.ToArgb(), bmap.GetPixel(260, 201).ToArgb())
+        End Using
     End Sub
 
     ' Der Punkt (150, 100) des ersten Aufrufs bleibt beim zweiten als Spur bei (200, 550) stehen.

@@ -26,6 +26,12 @@ Public Class STTests
             Assert.Equal(Color.Red.ToArgb(), bmap.GetPixel(350, 467).ToArgb())
             Assert.Equal(Color.Green.ToArgb(), bmap.GetPixel(450, 450).ToArgb())
         End Using
+
+        ' Bei 0.5 Pixel je kN/m² beginnt die Gerade mit c = 100 bei 50 Pixeln über der σ-Achse.
+        calc.Cohesion = 100
+        Using bmap As Bitmap = calc.DrawMohrColoumb(500, 400, 50, False)
+            Assert.Equal(Color.Red.ToArgb(), bmap.GetPixel(260, 179).ToArgb())
+        End Using
     End Sub
 
 End Class
