@@ -157,7 +157,7 @@ Public Class PQ
             g.DrawString("q = (" & Convert.ToChar(963) & Convert.ToChar(8321) & "' - " & Convert.ToChar(963) & Convert.ToChar(8322) & "') / 2  [kN/m²]", New Font("Arial", 14) _
                 , Brushes.Black, margin / 8, height / 2, rotSringFormat)
 
-            Dim radius As Integer
+            Dim alpha As Integer
 
 
             ' Zeichne die Spuren der vorherigen Mausposition
@@ -168,8 +168,8 @@ Public Class PQ
 
                 For i = 0 To mTail.Length - 1
 
-                    radius = Math.Exp(A * (255 - i))
-                    pen.Color = Color.FromArgb(radius, Color.LightBlue)
+                    alpha = Math.Exp(A * (255 - i))
+                    pen.Color = Color.FromArgb(alpha, Color.LightBlue)
                     g.DrawLine(pen, mTail(i).X - 14, mTail(i).Y, mTail(i).X + 14, mTail(i).Y)
                     g.DrawLine(pen, mTail(i).X, mTail(i).Y - 14, mTail(i).X, mTail(i).Y + 14)
                     g.DrawEllipse(pen, mTail(i).X - 6, mTail(i).Y - 6, 12, 12)
