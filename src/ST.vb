@@ -272,10 +272,10 @@ Public Class ST
         Dim e As Double = Math.Sqrt(err(0) * err(0) - (c - sig(0)) ^ 2)
         ' Slope and offset of that tangent: 86.60 / 150 = 0.577 and 86.60 - 0.577·100 = 28.87.
         ' They are returned as {offset, slope}.
-        Dim sinPhi As Double = e / (c - m1)
-        Dim m0 As Double = e - sinPhi * c
+        Dim tanPhi As Double = e / (c - m1)
+        Dim m0 As Double = e - tanPhi * c
 
-        Return {m0, sinPhi}
+        Return {m0, tanPhi}
 
     End Function
 
