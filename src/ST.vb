@@ -221,17 +221,17 @@ Public Class ST
         End If
         ' Mittelpunkt der Kurve
         Dim count As Integer = sig1.Length
-        Dim err(count - 1) As Double
+        Dim tau(count - 1) As Double
         Dim sig(count - 1) As Double
 
         For i As Integer = 0 To count - 1
-            ' sig is the circle center p and err the radius q. Sig1 300, Sig23 100 and u 50 give
+            ' sig is the circle center p and tau the radius q. Sig1 300, Sig23 100 and u 50 give
             ' 150 and 100.
             sig(i) = (sig1(i) - u(i) + (sig23(i) - u(i))) / 2
-            err(i) = (sig1(i) - u(i) - (sig23(i) - u(i))) / 2
+            tau(i) = (sig1(i) - u(i) - (sig23(i) - u(i))) / 2
         Next
 
-        ' Löse die Gleichung err = m1 * sig + m0 durch Aufstellen der Normalengleichung
+        ' Löse die Gleichung tau = m1 * sig + m0 durch Aufstellen der Normalengleichung
         Dim m As Integer = 1 ' Grad der Ausgleichsfunktion
         ' Row 0 holds p and row 1 holds ones (p^0), so the two coefficients are the slope and the
         ' offset.
@@ -244,7 +244,7 @@ Public Class ST
             Next
         Next
         For i = 0 To count - 1
-            Y(i, 0) = err(i)
+            Y(i, 0) = tau(i)
             Y(i, 1) = 0
         Next
 
@@ -261,15 +261,15 @@ Public Class ST
         phi = (sig(0) - m1) / 2
         ' From here on, only the first test is used.
         r = (sig(0) - m1) / 2
-        Dim b As Double = (2 * r * r - err(0) * err(0)) / (2 * r)
+        Dim b As Double = (2 * r * r - tau(0) * tau(0)) / (2 * r)
         ' (c, e) is where the first circle (center p0, radius q0) crosses the circle whose
         ' diameter runs from m1 to p0. That makes the line from (m1, 0) through (c, e) tangent to
         ' the first circle. For p0 150, q0 100 and m1 -50, this gives r 100, aPart 50, c 100 and e
         ' 86.60.
-        Dim aPart As Double = err(0) * err(0) / (2 * r)
+        Dim aPart As Double = tau(0) * tau(0) / (2 * r)
         Dim c As Double = sig(0) - aPart
-        ' If aPart exceeds err(0), the argument of the root is negative and e becomes NaN.
-        Dim e As Double = Math.Sqrt(err(0) * err(0) - (c - sig(0)) ^ 2)
+        ' If aPart exceeds tau(0), the argument of the root is negative and e becomes NaN.
+        Dim e As Double = Math.Sqrt(tau(0) * tau(0) - (c - sig(0)) ^ 2)
         ' Slope and offset of that tangent: 86.60 / 150 = 0.577 and 86.60 - 0.577·100 = 28.87.
         ' They are returned as {offset, slope}.
         Dim tanPhi As Double = e / (c - m1)
