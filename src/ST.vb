@@ -255,13 +255,9 @@ Public Class ST
         Dim m1 As Double = -resultVektor(0, 1) / resultVektor(0, 0)
 
         ' Die Parameter der Kurve (Winkel und Kreisradius)
-        Dim phi As Double
         Dim r As Double
-        ' Bestimme Schnittpunkt phi ...
-        phi = (sig(0) - m1) / 2
         ' From here on, only the first test is used.
         r = (sig(0) - m1) / 2
-        Dim b As Double = (2 * r * r - tau(0) * tau(0)) / (2 * r)
         ' (c, e) is where the first circle (center p0, radius q0) crosses the circle whose
         ' diameter runs from m1 to p0. That makes the line from (m1, 0) through (c, e) tangent to
         ' the first circle. For p0 150, q0 100 and m1 -50, this gives r 100, aPart 50, c 100 and e
